@@ -44,7 +44,7 @@ Public Class Tamaños
     Private Sub CargarTamaños()
         Try
             Dim sql As String = "Select id,simbolo from formulados_tamanos"
-            Dim ds As DataSet = (New Conexiones.cls_conexion).Ds(sql, "")
+            Dim ds As DataSet = (New Conexiones.cls_conexion).Ds(sql, "tamaño")
             For Each row As DataRow In ds.Tables("tamaño").Rows
                 Dim Xsimbolo As String = ""
                 If row.Item("simbolo") Is DBNull.Value Then

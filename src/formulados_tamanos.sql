@@ -1,0 +1,1 @@
+CREATE TABLE IF NOT EXISTS formulados_tamanos (id BIGINT PRIMARY KEY, simbolo VARCHAR(20) NULL);
