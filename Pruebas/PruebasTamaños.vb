@@ -18,4 +18,17 @@ Public Class PruebasTamaños
         Assert.Equal("", Base.Tamaño.SimboloTamaño(902))
         Assert.Equal("0", Base.Tamaño.SimboloTamaño(903))
     End Sub
+
+    <Fact>
+    Public Sub CargarTamañosSinTablaFalla()
+        Using conexion As New MySqlConnection(ConfigurationManager.ConnectionStrings("Conexiones").ConnectionString)
+            conexion.Open()
+            Call New MySqlCommand("RENAME TABLE formulados_tamanos TO formulados_tamanos_fuera", conexion).ExecuteNonQuery()
+            Try
+                Assert.ThrowsAny(Of Exception)(Function() New Tamaños())
+            Finally
+                Call New MySqlCommand("RENAME TABLE formulados_tamanos_fuera TO formulados_tamanos", conexion).ExecuteNonQuery()
+            End Try
+        End Using
+    End Sub
 End Class

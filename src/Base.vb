@@ -56,7 +56,7 @@ Public Class Tamaños
                 TamañosQueExisten.Add(New TamañosExistentes(CLng(row.Item("id")), Xsimbolo))
             Next
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
