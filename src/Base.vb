@@ -62,12 +62,12 @@ Public Class Tamaños
 
     Public Function SimboloTamaño(ByVal TamañoABuscar As Integer) As String
         IdTamañoABuscar = TamañoABuscar
-        Dim LaRecetaEncontrada As List(Of TamañosExistentes) = TamañosQueExisten.FindAll(AddressOf FindID_Simbolo)
+        Dim TamañosEncontrados As List(Of TamañosExistentes) = TamañosQueExisten.FindAll(AddressOf FindID_Simbolo)
 
-        If LaRecetaEncontrada.Count = 0 Then
+        If TamañosEncontrados.Count = 0 Then
             Return CStr(0)
         Else
-            Return LaRecetaEncontrada(0).Simbolo
+            Return TamañosEncontrados(0).Simbolo
         End If
     End Function
 
