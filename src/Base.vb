@@ -65,7 +65,7 @@ Public Class Tamaños
         Dim TamañosEncontrados As List(Of TamañosExistentes) = TamañosQueExisten.FindAll(AddressOf FindID_Simbolo)
 
         If TamañosEncontrados.Count = 0 Then
-            Return CStr(0)
+            Return "0"
         Else
             Return TamañosEncontrados(0).Simbolo
         End If
